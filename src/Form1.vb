@@ -109,7 +109,7 @@ Public Class Form1
                             Exit Sub
                         End If
                     ElseIf SearchBy = NodeSearch.ByPath Then
-                        If InStr(1, UCase(TN.FullPath), UCase(Search)) > 0 Then
+                        If InStr(1, UCase(TN.FullPath.Replace("\"c, Path.DirectorySeparatorChar)), UCase(Search)) > 0 Then
                             ExpandParents(TN.Parent)
                             TN.EnsureVisible()
                             ' Form1 here is the default form instance, not the tree passed in as
