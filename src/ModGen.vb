@@ -56,8 +56,8 @@ Module ModGen
         Dim temparr() As String 'Temporary array used in the processing codes
         ' For example, "C:\a\b.txt" gives "b.txt", and a path ending in a backslash gives an empty
         ' string.
-        If (filepath.IndexOf("\") <> -1) Then 'Does a backslash exist ?
-            temparr = filepath.Split("\")
+        If (filepath.IndexOf(Path.DirectorySeparatorChar) <> -1) Then 'Does a separator exist ?
+            temparr = filepath.Split(Path.DirectorySeparatorChar)
             'If so, run a code that splits the filepath into an array
             FileOnly = temparr(temparr.GetUpperBound(0))
             'and then returns the last item in the array
