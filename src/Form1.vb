@@ -267,7 +267,7 @@ Public Class Form1
             For Each strFolder In System.IO.Directory.GetDirectories(FolderPath)
                 ' Node text is only the last path segment. Tag holds the full folder path that the
                 ' drag, paste and new-folder code read back.
-                SubTNode = TNode.Nodes.Add(strFolder.Substring(strFolder.LastIndexOf("\"c) + 1))
+                SubTNode = TNode.Nodes.Add(strFolder.Substring(strFolder.LastIndexOf(Path.DirectorySeparatorChar) + 1))
                 SubTNode.Tag = strFolder
                 ' Dummy child so the node shows an expand glyph before its folders are read.
                 ' BeforeExpand and AfterSelect swap it for the real subfolders.
@@ -358,7 +358,7 @@ Public Class Form1
                     ' "desktop.ini" is left out.
                     If InStr(LCase(File), "desktop.ini") = 0 Then
                         AddImages(File, False)
-                        Dim FileName As String = File.Substring(File.LastIndexOf("\"c) + 1)
+                        Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         ' Drops the last four characters, assuming a three-letter extension such
                         ' as ".lnk", so "Word.lnk" shows as "Word". A name shorter than four
                         ' characters makes Remove throw, which ends the listing through the Catch.
@@ -586,7 +586,7 @@ Public Class Form1
                         strLastWriteTime = System.IO.File.GetLastWriteTime(File).ToString
                         If InStr(LCase(File), "desktop.ini") = 0 Then
                             AddImages(File, True)
-                            Dim FileName As String = File.Substring(File.LastIndexOf("\"c) + 1)
+                            Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                             Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
                             Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
                             Me.ListView1.Items(Index).Tag = File
@@ -897,7 +897,7 @@ Public Class Form1
                     strLastWriteTime = System.IO.File.GetLastWriteTime(File).ToString
                     If InStr(LCase(File), "desktop.ini") = 0 Then
                         AddImages(File, False)
-                        Dim FileNameOnly As String = File.Substring(File.LastIndexOf("\"c) + 1)
+                        Dim FileNameOnly As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileNameOnly.Remove(Len(FileNameOnly) - 4, 4)
                         Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
                         Me.ListView1.Items(ItemIndex).Tag = File
@@ -1092,8 +1092,8 @@ LevelFoundN:
                 ' A file whose name already exists in the target folder is skipped without notice.
                 ' With CutFiles set, the source is deleted only after its copy succeeded, and a
                 ' failed delete is ignored.
-                If System.IO.File.Exists(NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf("\"c) + 1)) = False Then
-                    System.IO.File.Copy(ListBox1.Items(iloop), NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf("\"c) + 1))
+                If System.IO.File.Exists(NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf(Path.DirectorySeparatorChar) + 1)) = False Then
+                    System.IO.File.Copy(ListBox1.Items(iloop), NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf(Path.DirectorySeparatorChar) + 1))
                     If CutFiles = True Then
                         Try
                             System.IO.File.Delete(ListBox1.Items(iloop))
@@ -1118,7 +1118,7 @@ LevelFoundN:
                     Dim strLastWriteTime As String = System.IO.File.GetLastWriteTime(File).ToString
                     If InStr(LCase(File), "desktop.ini") = 0 Then
                         AddImages(File, False)
-                        Dim FileName As String = File.Substring(File.LastIndexOf("\"c) + 1)
+                        Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
                         Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
                         Me.ListView1.Items(Index).Tag = File
@@ -1319,8 +1319,8 @@ LevelFoundN:
         For iloop = 0 To ItemsSelected - 1
             If System.IO.File.Exists(ListBox1.Items(iloop)) = True Then
                 Dim file As String = ListBox1.Items(iloop)
-                If System.IO.File.Exists(NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf("\"c) + 1)) = False Then
-                    System.IO.File.Copy(ListBox1.Items(iloop), NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf("\"c) + 1))
+                If System.IO.File.Exists(NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf(Path.DirectorySeparatorChar) + 1)) = False Then
+                    System.IO.File.Copy(ListBox1.Items(iloop), NodeSelectedFullPath & "\" & file.Substring(file.LastIndexOf(Path.DirectorySeparatorChar) + 1))
                     If CutFiles = True Then
                         Try
                             System.IO.File.Delete(ListBox1.Items(iloop))
@@ -1343,7 +1343,7 @@ LevelFoundN:
                     Dim strLastWriteTime As String = System.IO.File.GetLastWriteTime(File).ToString
                     If InStr(LCase(File), "desktop.ini") = 0 Then
                         AddImages(File, False)
-                        Dim FileName As String = File.Substring(File.LastIndexOf("\"c) + 1)
+                        Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
                         Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
                         Me.ListView1.Items(Index).Tag = File
