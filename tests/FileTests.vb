@@ -1,0 +1,82 @@
+Public Class FileTests
+    Inherits Sandbox
+
+    <Fact>
+    Public Sub DeleteSendsTheSelectedFilesToTheRecycleBin()
+        MakeFile("Programs\Chess.lnk")
+        MakeFile("Programs\Go.lnk")
+        MakeFile("Programs\Hearts.lnk")
+        OnUi(Sub()
+                 ShowMain()
+                 Main.TreeView1.SelectedNode = NodeAt("Programs")
+                 SelectRows("Chess", "Go")
+                 Main.DeleteToolStripMenuItem.PerformClick()
+                 Assert.Equal({"Hearts"}, Rows())
+                 SelectRows("Hearts")
+                 Raise(Main.ListView1, "OnKeyUp", New KeyEventArgs(Keys.Delete))
+                 Assert.Empty(Rows())
+             End Sub)
+        Assert.True(Trashed("Chess.lnk") AndAlso Trashed("Go.lnk") AndAlso Trashed("Hearts.lnk"))
+        Assert.Empty(Directory.GetFiles(Path.Combine(Menu, "Programs")))
+    End Sub
+
+    <Fact>
+    Public Sub CopyPastesCopiesCutPasteMovesAndAClashIsSkipped()
+        MakeFile("Programs\Games\Chess.lnk")
+        MakeFile("Programs\Games\Go.lnk")
+        Dim clash As String = MakeFile("Programs\Fun\Go.lnk")
+        OnUi(Sub()
+                 ShowMain()
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Games")
+                 SelectRows("Chess", "Go")
+                 Main.CopyFileToolStripMenuItem.PerformClick()
+                 RightClick(NodeAt("Programs", "Fun"))
+                 Main.PasteFileToolStripMenuItem1.PerformClick()
+                 Assert.Equal({"Chess", "Go"}, Rows())
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Games")
+                 SelectRows("Chess")
+                 Main.CutToolStripMenuItem.PerformClick()
+                 RightClick(NodeAt("Programs"))
+                 Main.PasteFileToolStripMenuItem.PerformClick()
+                 Assert.Equal({"Chess"}, Rows())
+             End Sub)
+        Assert.Equal("Programs\Fun\Go.lnk", File.ReadAllText(clash))
+        Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Fun", "Chess.lnk")))
+        Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Chess.lnk")))
+        Assert.Equal({"Go.lnk"}, Directory.GetFiles(Path.Combine(Menu, "Programs", "Games")).Select(Function(f) Path.GetFileName(f)))
+    End Sub
+
+    <Fact>
+    Public Sub FilePropertiesShowsTheFileOrTheMissingFileMessage()
+        Dim chess As String = MakeFile("Programs\Chess.lnk")
+        OnUi(Sub()
+                 ShowMain()
+                 Main.TreeView1.SelectedNode = NodeAt("Programs")
+                 SelectRows("Chess")
+                 Dim shown As String = CaptureOutput(Sub() Main.FilePropertiesToolStripMenuItem.PerformClick())
+                 Assert.Contains(chess & ", 18 bytes", shown)
+                 File.Delete(chess)
+                 Main.FilePropertiesToolStripMenuItem.PerformClick()
+                 WaitUntil(Function() Messages.Count = 1)
+             End Sub)
+        Assert.Equal("There was an error the file can not be found", Messages.Single())
+    End Sub
+
+    <Fact>
+    Public Sub DraggingRowsOntoAFolderMovesThemThere()
+        MakeFile("Programs\Games\Chess.lnk")
+        MakeFile("Programs\Games\Go.lnk")
+        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Fun"))
+        OnUi(Sub()
+                 ShowMain()
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Games")
+                 Dim dragged() As ListViewItem = Main.ListView1.Items.Cast(Of ListViewItem).ToArray()
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Fun")
+                 RightClick(NodeAt("Programs", "Fun"))
+                 Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject("System.Windows.Forms.ListViewItem()", dragged), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+                 Assert.Equal({"Chess", "Go"}, Rows())
+             End Sub)
+        Assert.Empty(Directory.GetFiles(Path.Combine(Menu, "Programs", "Games")))
+        Assert.Equal(2, Directory.GetFiles(Path.Combine(Menu, "Programs", "Fun")).Length)
+    End Sub
+End Class

@@ -1,0 +1,76 @@
+Public Class FolderTests
+    Inherits Sandbox
+
+    <Fact>
+    Public Sub NewFolderIsMadeUnderTheHoveredFolderWithTheFirstFreeName()
+        OnUi(Sub()
+                 ShowMain()
+                 Dim programs As TreeNode = NodeAt("Programs")
+                 RightClick(programs)
+                 Raise(Main.TreeView1, "OnNodeMouseHover", New TreeNodeMouseHoverEventArgs(programs))
+                 Main.AddFolderToolStripMenuItem.PerformClick()
+                 Assert.Equal("New Folder", Main.TreeView1.SelectedNode.Text)
+                 Main.AddFolderToolStripMenuItem.PerformClick()
+                 Assert.Equal("New Folder (1)", Main.TreeView1.SelectedNode.Text)
+                 Assert.Same(programs, Main.TreeView1.SelectedNode.Parent)
+             End Sub)
+        Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "New Folder")))
+        Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "New Folder (1)")))
+    End Sub
+
+    <Fact>
+    Public Sub RenameFolderRenamesTheDirectory()
+        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Games"))
+        OnUi(Sub()
+                 ShowMain()
+                 Dim games As TreeNode = NodeAt("Programs", "Games")
+                 RightClick(games)
+                 Main.RenameFolderToolStripMenuItem.PerformClick()
+                 Assert.True(games.IsEditing)
+                 Main.TreeView1.Controls.OfType(Of TextBox).Single().Text = "Fun"
+                 games.EndEdit(False)
+             End Sub)
+        Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "Fun")))
+        Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteFolderSendsItToTheRecycleBin()
+        MakeFile("Programs\Games\Chess.lnk")
+        OnUi(Sub()
+                 ShowMain()
+                 RightClick(NodeAt("Programs", "Games"))
+                 Main.DeleteToolStripMenuItem1.PerformClick()
+                 Assert.Empty(NodeAt("Programs").Nodes)
+             End Sub)
+        Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
+        Assert.True(Trashed("Games"))
+    End Sub
+
+    <Fact>
+    Public Sub DraggingAFolderOntoAnotherMovesItWithAllItsFiles()
+        MakeFile("Programs\Games\Chess.lnk")
+        MakeFile("Programs\Games\Cards\Hearts.lnk")
+        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Fun"))
+        OnUi(Sub()
+                 ShowMain()
+                 Dim games As TreeNode = NodeAt("Programs", "Games")
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Fun")
+                 Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject(games), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+                 Assert.Same(games, Main.TreeView1.SelectedNode)
+                 Assert.Equal("Fun", games.Parent.Text)
+             End Sub)
+        Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Fun", "Games", "Chess.lnk")))
+        Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Fun", "Games", "Cards", "Hearts.lnk")))
+        Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
+    End Sub
+
+    <Fact>
+    Public Sub FileCopyActionCompletesAlsoWhenTheCopyFails()
+        Using copy As New AllFoldersandFilesTree.FileCopyAction(Path.Combine(Menu, "missing.lnk"), Path.Combine(Menu, "copy.lnk"))
+            WaitUntil(Function() copy.hasCompleted)
+        End Using
+        Assert.False(File.Exists(Path.Combine(Menu, "copy.lnk")))
+    End Sub
+End Class
