@@ -781,14 +781,15 @@ Public Class Form1
     End Sub
     Private Sub TreeView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseDown
         Try
-            ' The old selection's full path is read first and written back into its Tag, keeping
-            ' Tag equal to that node's directory.
-            Dim b As String = Me.TreeView1.SelectedNode.FullPath
+            ' The pressed node is taken first.
             NodeSelected = Me.TreeView1.GetNodeAt(e.Location)
             ' A press on empty space makes GetNodeAt return Nothing. NodeSelected becomes Nothing,
             ' this line throws, and NodeSelectedFullPath and NodeIndex keep their earlier values.
             NodeSelectedFullPath = Me.TreeView1.GetNodeAt(e.Location).FullPath
             NodeIndex = Me.TreeView1.GetNodeAt(e.Location).Index
+            ' The old selection's full path is read and written back into its Tag, keeping Tag
+            ' equal to that node's directory.
+            Dim b As String = Me.TreeView1.SelectedNode.FullPath
             Me.TreeView1.SelectedNode.Tag = b
             Me.TreeView1.Update()
         Catch ex As Exception
@@ -828,9 +829,6 @@ Public Class Form1
             If SHFileOp.fAnyOperationsAborted = False Then
                 Me.TreeView1.SelectedNode.Remove()
                 If Me.ListView1.Items.Count <> 0 Then Me.ListView1.AutoResizeColumn(0, ColumnHeaderAutoResizeStyle.ColumnContent)
-
-                NodeSelected.EnsureVisible()
-                Me.TreeView1.SelectedNode = NodeSelected
 
             End If
         Catch ex As Exception

@@ -9,7 +9,9 @@ Public Class BrowseTests
         OnUi(Sub()
                  ShowMain()
                  Dim games As TreeNode = NodeAt("Programs", "Games")
+                 ' The selection a focused tree already holds, then a press on the folder.
                  Main.TreeView1.SelectedNode = games
+                 Press(games, MouseButtons.Left)
                  Assert.Equal("Cards", games.Nodes(0).Text)
                  Assert.Equal({"Chess"}, Rows())
                  Dim row As ListViewItem = Main.ListView1.Items(0)
@@ -17,6 +19,11 @@ Public Class BrowseTests
                  Assert.Equal(File.GetLastWriteTime(chess).ToString, row.SubItems(2).Text)
                  Assert.True(Main.ImageList1.Images.ContainsKey(row.ImageKey))
                  Assert.Equal(chess, Path.GetFullPath(row.Tag))
+                 ' After Refresh list, a press on another folder lists that folder's files.
+                 Main.ToolStripButton13.PerformClick()
+                 Main.ToolStripButton8.PerformClick()
+                 Press(NodeAt("Programs", "Games", "Cards"), MouseButtons.Left)
+                 Assert.Equal({"Hearts"}, Rows())
              End Sub)
     End Sub
 

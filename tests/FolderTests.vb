@@ -38,12 +38,19 @@ Public Class FolderTests
     <Fact>
     Public Sub DeleteFolderSendsItToTheRecycleBin()
         MakeFile("Programs\Games\Chess.lnk")
+        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Office"))
         OnUi(Sub()
                  ShowMain()
+                 RightClick(NodeAt("Programs", "Office"))
+                 ' After Refresh list the folder pressed next is the one deleted.
+                 Main.ToolStripButton13.PerformClick()
+                 Main.ToolStripButton8.PerformClick()
                  RightClick(NodeAt("Programs", "Games"))
                  Main.DeleteToolStripMenuItem1.PerformClick()
-                 Assert.Empty(NodeAt("Programs").Nodes)
+                 Assert.Equal("Office", NodeAt("Programs").Nodes.Cast(Of TreeNode).Single().Text)
              End Sub)
+        Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "Office")))
+        Assert.Empty(Messages)
         Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
         Assert.True(Trashed("Games"))
     End Sub

@@ -61,7 +61,14 @@ Public MustInherit Class Sandbox
     ''' A right press and release on the node, as the folder menu needs before it opens.
     ''' </summary>
     Protected Sub RightClick(ByVal node As TreeNode)
-        Dim args As New MouseEventArgs(MouseButtons.Right, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)
+        Press(node, MouseButtons.Right)
+    End Sub
+
+    ''' <summary>
+    ''' A press and release on the node through the tree's own mouse down and up.
+    ''' </summary>
+    Protected Sub Press(ByVal node As TreeNode, ByVal button As MouseButtons)
+        Dim args As New MouseEventArgs(button, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)
         Raise(Main.TreeView1, "OnMouseDown", args)
         Raise(Main.TreeView1, "OnMouseUp", args)
     End Sub
