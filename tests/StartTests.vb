@@ -26,7 +26,8 @@ Public Class StartTests
                 Using designed As New AllFoldersandFilesTree.Form1()
                     title = designed.Text
                 End Using
-                Dim find As Process = Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name """ & Text.RegularExpressions.Regex.Escape(title).Replace("\ ", " ") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                ' xdotool gives up at once where a window goes while it looks (BadWindow): asked again.
+                Dim find As Process = Process.Start(New ProcessStartInfo("timeout", "60 bash -c ""until xdotool search --onlyvisible --name '" & Text.RegularExpressions.Regex.Escape(title).Replace("\ ", " ") & "'; do sleep 0.2; done""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 find.WaitForExit()
                 Assert.Equal(0, find.ExitCode)
             Finally
