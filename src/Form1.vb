@@ -8,13 +8,13 @@ Public Class Form1
 
     'Declare  the structure for the file.
     Private Structure SHFILEOPSTRUCT
-        Dim hwnd As Integer
+        Dim hwnd As IntPtr
         Dim wFunc As Integer
         Dim pFrom As String
         Dim pTo As String
         Dim fFlags As Int16
         Dim fAnyOperationsAborted As Boolean
-        Dim hNameMappings As Integer
+        Dim hNameMappings As IntPtr
         Dim lpszProgressTitle As String
     End Structure
 

@@ -6,13 +6,13 @@ Public Class Val
 
     <StructLayout(LayoutKind.Sequential)> _
       Private Structure SHFILEOPSTRUCT
-        Public hwnd As Integer
+        Public hwnd As IntPtr
         Public wFunc As Integer
         Public pFrom As String
         Public pTo As String
         Public fFlags As Short
         Public fAnyOperationsAborted As Boolean
-        Public hNameMappings As Integer
+        Public hNameMappings As IntPtr
         Public lpszProgressTitle As String
     End Structure
 

@@ -9,7 +9,8 @@
 #include <time.h>
 #include <sys/stat.h>
 
-/* Layouts as the VB Declare statements give them to Mono's marshaller. */
+/* SHFILEINFO and SHFILEOPSTRUCT as the 64-bit shell lays them out; SHELLEXECUTEINFO as the
+   VB class gives it to Mono's marshaller. */
 typedef struct {
     void *hIcon;
     int iIcon;
@@ -19,13 +20,13 @@ typedef struct {
 } SHFILEINFO;
 
 typedef struct {
-    int hwnd;
+    void *hwnd;
     int wFunc;
     const char *pFrom;
     const char *pTo;
     short fFlags;
     int fAnyOperationsAborted;
-    int hNameMappings;
+    void *hNameMappings;
     const char *lpszProgressTitle;
 } SHFILEOPSTRUCT;
 
