@@ -59,6 +59,7 @@ Public Class Form1
     Private Declare Function EnableWindow Lib "user32" (ByVal hWnd As IntPtr, ByVal bEnable As Boolean) As Int32
     Private Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hWnd As IntPtr, ByVal lpString As String, ByVal nMaxCount As Int32) As Int32
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal wMsg As Int32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Integer
 
     Private Class TreeNodeSearch
         Implements IDisposable
@@ -256,6 +257,7 @@ Public Class Form1
         SmallIcon = SHGetFileInfo(strFileName, 0, shinfo, System.Runtime.InteropServices.Marshal.SizeOf(shinfo), SHGFI_ICON)
 
         Icn = Icon.FromHandle(shinfo.hIcon).ToBitmap
+        DestroyIcon(shinfo.hIcon)
         ' The icon is stored keyed by the full path, and list rows find it through that key.
         ImageList1.Images.Add(strFileName.ToString, Icn)
     End Sub

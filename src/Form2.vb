@@ -31,6 +31,7 @@ Public Class Form2
     "SHGetFileInfo" (ByVal pszPath As String, ByVal dwFileAttributes As Int32, _
     ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Int32, _
     ByVal uFlags As Int32) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Integer
 
     Private Structure SHFILEINFO
         Public hIcon As IntPtr
@@ -53,7 +54,9 @@ Public Class Form2
 
         hImg = SHGetFileInfo(strFileName, 0, shInfo, System.Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON)
 
+        If shInfo.hIcon = IntPtr.Zero Then Exit Sub
         imgBit = System.Drawing.Icon.FromHandle(shInfo.hIcon).ToBitmap
+        DestroyIcon(shInfo.hIcon)
         ImageList1.Images.Add(strFileName.ToString, imgBit)
 
     End Sub

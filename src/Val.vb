@@ -40,6 +40,7 @@ Public Class Val
            ByRef psfi As SHFILEINFO, _
            ByVal cbFileInfo As Integer, _
            ByVal uFlags As Integer) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Integer
 
     Private Const SHGFI_ICON As Integer = &H100
     Private Const SHGFI_SMALLICON As Integer = &H1
@@ -112,6 +113,7 @@ Public Class Val
         hImg = SHGetFileInfo(strFileName, 0, fileInfo, _
               Marshal.SizeOf(fileInfo), SHGFI_ICON)
         Dim myBitmap As Bitmap = Icon.FromHandle(fileInfo.hIcon).ToBitmap
+        DestroyIcon(fileInfo.hIcon)
         imlLargeListView.Images.Add(strFileName.ToString, myBitmap)
     End Sub
 

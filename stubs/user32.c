@@ -1,7 +1,8 @@
 /* Stand-in for the Windows taskbar that the forms reach through user32.dll under Mono:
    windows Shell_TrayWnd, its Button, TrayNotifyWnd and TrayClockWClass, found by class
-   name; each change of their state prints one line. Built into libuser32.so beside the
-   exe, where Mono's P/Invoke finds it. */
+   name; each change of their state prints one line. DestroyIcon frees the icons that
+   shell32.c hands out. Built into libuser32.so beside the exe, where Mono's P/Invoke
+   finds it. */
 #include <stdio.h>
 #include <string.h>
 #include <stdint.h>
@@ -74,6 +75,14 @@ int GetWindowTextA(intptr_t hWnd, char *lpString, int nMaxCount)
         return 0;
     snprintf(lpString, nMaxCount, "%s", start_text);
     return (int)strlen(lpString);
+}
+
+/* libgdiplus; under Mono an HICON is a GDI+ image (see shell32.c). */
+extern int GdipDisposeImage(void *image);
+
+int DestroyIcon(void *hIcon)
+{
+    return hIcon != NULL && GdipDisposeImage(hIcon) == 0;
 }
 
 int SendMessageA(intptr_t hWnd, int wMsg, int wParam, int lParam)
