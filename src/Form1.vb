@@ -472,7 +472,7 @@ Public Class Form1
     ''' <summary>
     ''' Copies every file under org to the same relative path under des, creating folders as needed.
     ''' Existing targets are skipped with a message and per-file errors are only shown. The result
-    ''' is always True. Removing the source is left to the caller.
+    ''' is True only when every file was copied. Removing the source is left to the caller.
     ''' </summary>
     Public Function moveit(ByVal org As String, ByVal des As String) As Boolean
         Dim FS() As FileInfo
@@ -519,7 +519,7 @@ Public Class Form1
 
 
                         cpyFS.Dispose()
-                        iCount += 1
+                        If System.IO.File.Exists(FI2.FullName) Then iCount += 1
 
                     Else
                         MsgBox("File already exists: " & sDes & vbNewLine)
@@ -532,7 +532,7 @@ Public Class Form1
             End Try
         Next
 
-        Return True
+        Return iCount = FS.Length
 
     End Function
     Private Sub TreeView1_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragDrop
@@ -551,8 +551,7 @@ Public Class Form1
                     destinationNode.Nodes.Add(newNode)
                 End If
 
-                ' The source tree is deleted recursively only after moveit returns, and moveit
-                ' returns True in every case.
+                ' The source tree is deleted recursively only when moveit copied every file.
                 If moveit(newNode.Tag, destinationNode.Tag & "\" & newNode.Text) Then
                     System.IO.Directory.Delete(newNode.Tag & "\", True)
                 End If
@@ -565,16 +564,16 @@ Public Class Form1
             End Try
         Else
             ' List drags arrive under the format name that ListView1_ItemDrag uses. Any other drop
-            ' that is not a tree node lands here too.
+            ' that is not a tree node lands here too and is left alone.
             Dim lvi2 As ListViewItem() = CType(e.Data.GetData("System.Windows.Forms.ListViewItem()"), ListViewItem())
+            If lvi2 Is Nothing Then Exit Sub
             Dim c As Integer = 0
             Dim File As String
             Dim strFileExt As String
             Dim strLastWriteTime As String
             For Each lvi As ListViewItem In lvi2
-                ' The destination name is rebuilt from the row text plus ".lnk", so every moved
-                ' file gets that extension.
-                System.IO.File.Move(lvi2(c).Tag, Me.TreeView1.SelectedNode.FullPath & "\" & lvi2(c).Text & ".lnk")
+                ' The moved file keeps its own name, extension included.
+                System.IO.File.Move(lvi2(c).Tag, Me.TreeView1.SelectedNode.FullPath & "\" & Path.GetFileName(lvi2(c).Tag))
                 c += 1
             Next
             Me.ListView1.Items.Clear()

@@ -66,6 +66,8 @@ Public Class FileTests
     Public Sub DraggingRowsOntoAFolderMovesThemThere()
         MakeFile("Programs\Games\Chess.lnk")
         MakeFile("Programs\Games\Go.lnk")
+        MakeFile("Programs\Games\Help.url")
+        Dim other As String = MakeFile("Programs\Notes.txt")
         Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Fun"))
         OnUi(Sub()
                  ShowMain()
@@ -74,9 +76,12 @@ Public Class FileTests
                  Main.TreeView1.SelectedNode = NodeAt("Programs", "Fun")
                  RightClick(NodeAt("Programs", "Fun"))
                  Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject("System.Windows.Forms.ListViewItem()", dragged), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
-                 Assert.Equal({"Chess", "Go"}, Rows())
+                 Assert.Equal({"Chess", "Go", "Help"}, Rows())
+                 ' Files dragged in from elsewhere are neither rows nor a folder: nothing moves.
+                 Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {other}), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
              End Sub)
         Assert.Empty(Directory.GetFiles(Path.Combine(Menu, "Programs", "Games")))
-        Assert.Equal(2, Directory.GetFiles(Path.Combine(Menu, "Programs", "Fun")).Length)
+        Assert.Equal({"Chess.lnk", "Go.lnk", "Help.url"}, Directory.GetFiles(Path.Combine(Menu, "Programs", "Fun")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.True(File.Exists(other))
     End Sub
 End Class

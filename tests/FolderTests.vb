@@ -59,7 +59,8 @@ Public Class FolderTests
     Public Sub DraggingAFolderOntoAnotherMovesItWithAllItsFiles()
         MakeFile("Programs\Games\Chess.lnk")
         MakeFile("Programs\Games\Cards\Hearts.lnk")
-        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Fun"))
+        Dim word As String = MakeFile("Programs\Office\Word.lnk")
+        MakeFile("Programs\Fun\Office\Word.lnk")
         OnUi(Sub()
                  ShowMain()
                  Dim games As TreeNode = NodeAt("Programs", "Games")
@@ -67,10 +68,15 @@ Public Class FolderTests
                  Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject(games), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
                  Assert.Same(games, Main.TreeView1.SelectedNode)
                  Assert.Equal("Fun", games.Parent.Text)
+                 ' A file that is there already is not copied, so its source folder is kept.
+                 Main.TreeView1.SelectedNode = NodeAt("Programs", "Fun")
+                 Raise(Main.TreeView1, "OnDragDrop", New DragEventArgs(New DataObject(NodeAt("Programs", "Office")), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
              End Sub)
         Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Fun", "Games", "Chess.lnk")))
         Assert.True(File.Exists(Path.Combine(Menu, "Programs", "Fun", "Games", "Cards", "Hearts.lnk")))
         Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
+        Assert.Equal("Programs\Office\Word.lnk", File.ReadAllText(word))
+        Assert.Equal("Programs\Fun\Office\Word.lnk", File.ReadAllText(Path.Combine(Menu, "Programs", "Fun", "Office", "Word.lnk")))
     End Sub
 
     <Fact>
