@@ -304,7 +304,7 @@ Public Class Form1
         If e.Label Is Nothing Then Exit Sub
         ' Paths without a drive colon are treated as not renamable; every node under an absolute
         ' root has one.
-        If InStr(sxd, ":") = 0 Then e.CancelEdit = True : MsgBox("Folder cannot be renamed")
+        If InStr(sxd, ":") = 0 Then e.CancelEdit = True : MsgBox("Folder cannot be renamed") : Exit Sub
 
         Try
             Dim newlabel As String = e.Label
@@ -324,6 +324,7 @@ Public Class Form1
             Directory.Move((sxd), path)
         Catch ex As Exception
             MsgBox("Folder cannot be renamed")
+            Me.TreeView1.Nodes.Clear()
             Dim t As TreeNode = Me.TreeView1.Nodes.Add(Me.UserType) 'add the root node
             AddAllFolders(t, Me.UserType)
         End Try

@@ -21,6 +21,7 @@ Public Class FolderTests
     <Fact>
     Public Sub RenameFolderRenamesTheDirectory()
         Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Games"))
+        Directory.CreateDirectory(Path.Combine(Menu, "Programs", "Office"))
         OnUi(Sub()
                  ShowMain()
                  Dim games As TreeNode = NodeAt("Programs", "Games")
@@ -29,10 +30,28 @@ Public Class FolderTests
                  Assert.True(games.IsEditing)
                  Main.TreeView1.Controls.OfType(Of TextBox).Single().Text = "Fun"
                  games.EndEdit(False)
+                 Assert.Empty(Messages)
+                 ' A name that is taken: the message once, and the tree keeps one root.
+                 Dim office As TreeNode = NodeAt("Programs", "Office")
+                 RightClick(office)
+                 Main.RenameFolderToolStripMenuItem.PerformClick()
+                 Main.TreeView1.Controls.OfType(Of TextBox).Single().Text = "Fun"
+                 office.EndEdit(False)
+                 Assert.Equal(1, Main.TreeView1.Nodes.Count)
+                 ' A folder with no drive colon in its path: the message once, and nothing moves.
+                 Main.ToolStripButton4.PerformClick()
+                 RightClick(Main.TreeView1.Nodes(0))
+                 Main.RenameFolderToolStripMenuItem.PerformClick()
+                 Main.TreeView1.Controls.OfType(Of TextBox).Single().Text = "Fun"
+                 Main.TreeView1.Nodes(0).EndEdit(False)
+                 Assert.Equal(1, Main.TreeView1.Nodes.Count)
              End Sub)
         Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "Fun")))
+        Assert.True(Directory.Exists(Path.Combine(Menu, "Programs", "Office")))
         Assert.False(Directory.Exists(Path.Combine(Menu, "Programs", "Games")))
-        Assert.Empty(Messages)
+        Assert.Equal(3, Messages.Count)
+        Assert.Equal("Folder cannot be renamed", Messages(0))
+        Assert.Equal("Folder cannot be renamed", Messages(2))
     End Sub
 
     <Fact>
