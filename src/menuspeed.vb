@@ -20,5 +20,6 @@ Public Class menuspeed
         Dim mresult As String = ModReg.GetSettingString( _
         Registry.CurrentUser, _
         "Control Panel\Desktop", "MenuShowDelay", False)
+        If IsNumeric(mresult) Then TrackBar1.Value = mresult
     End Sub
 End Class

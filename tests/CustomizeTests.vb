@@ -26,15 +26,22 @@ Public Class CustomizeTests
 
     <Fact>
     Public Sub MenuSpeedWritesTheSlidersValue()
+        Using desktop As RegistryKey = Registry.CurrentUser.CreateSubKey("Control Panel\Desktop")
+            desktop.SetValue("MenuShowDelay", "1500")
+        End Using
+        Dim shown As Integer
         OnUi(Sub()
                  Main.Show()
                  WhenShown(Sub(dialog)
+                               ' The slider opens on the stored delay.
+                               shown = MyProject.Forms.menuspeed.TrackBar1.Value
                                MyProject.Forms.menuspeed.TrackBar1.Value = 1200
                                ClickButton(dialog, "Apply")
                                ClickButton(dialog, "Ok")
                            End Sub)
                  Main.MenuSpeedToolStripMenuItem.PerformClick()
              End Sub)
+        Assert.Equal(1500, shown)
         Assert.Equal("1200", Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue("MenuShowDelay"))
         Assert.Equal("You need to restart Windows for the change to take affect.", Messages.Single())
     End Sub
