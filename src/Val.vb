@@ -136,11 +136,12 @@ Public Class Val
             Dim DIR As New DirectoryInfo(Path)
             Dim dirs As DirectoryInfo() = DIR.GetDirectories
             For Each subdirectory As DirectoryInfo In dirs
-                ' A repair deeper down sets ProbFixed, which stops the remaining subfolders here
-                ' from being searched.
+                ' A repair deeper down sets ProbFixed, which stops the remaining subfolders and the
+                ' files here from being searched.
                 If ProbFixed Then Exit Sub
                 SearchDrive(subdirectory.FullName, LnkFileName)
             Next
+            If ProbFixed Then Exit Sub
 
             Dim Files As FileInfo() = DIR.GetFiles
             For Each file As FileInfo In Files
@@ -173,7 +174,8 @@ Public Class Val
     End Sub
 
     Private Sub FixShortcutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FixShortcutToolStripMenuItem.Click
-        FolderBrowser.ShowDialog() : Me.Cursor = Cursors.WaitCursor
+        If FolderBrowser.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
         PictureBox1.Visible = True : Me.Update()
         Try
             ' Searches for the file name of the missing target, taken from the shortcut of the
@@ -206,13 +208,14 @@ Public Class Val
                     ' cancelled.
                     If Not SHFileOp.fAnyOperationsAborted Then
                         item.Remove()
+                        SelectedListItem = -1
                     End If
                 End If
             Next
         Catch ex As Exception
             MsgBox("Could not delete file", MsgBoxStyle.Exclamation)
         End Try
-        If ListView1.SelectedItems.Count = 0 Then Button1.Visible = True
+        If ListView1.Items.Count = 0 Then Button1.Visible = False
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -59,12 +59,12 @@ Public Class ValidatorTests
                  Dim validator As AllFoldersandFilesTree.Val = OpenValidator()
                  validator.FolderBrowser.SelectedPath = Path.Combine(Root, "found")
                  validator.ListView1.Items.Cast(Of ListViewItem).First(Function(r) r.Text = go).Selected = True
-                 WhenShown(Sub(browser) browser.Close())
+                 WhenShown(Sub(browser) ClickButton(browser, "OK"))
                  Answer("Yes")
                  validator.Button1.PerformClick()
                  Assert.Equal(found, Main.getShortcutTarget(Path.GetDirectoryName(go), "Go.lnk"))
                  validator.ListView1.Items.Cast(Of ListViewItem).First(Function(r) r.Text <> go).Selected = True
-                 WhenShown(Sub(browser) browser.Close())
+                 WhenShown(Sub(browser) ClickButton(browser, "OK"))
                  Answer("No")
                  validator.FixShortcutToolStripMenuItem.PerformClick()
              End Sub)
