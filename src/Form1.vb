@@ -413,7 +413,9 @@ Public Class Form1
         bb = 0
         ' If the Shell Folders key is missing, OpenSubKey returns Nothing and the load fails with
         ' an exception. A missing value leaves the root Nothing.
-        strKeyAllUsers = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders").GetValue("Common Start Menu")
+        Using ShellFolders As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
+            strKeyAllUsers = ShellFolders.GetValue("Common Start Menu")
+        End Using
         ToolStripButton4.Text = Environment.UserName
         UserType = strKeyAllUsers
         TreeView1.Sort()
@@ -945,6 +947,7 @@ Public Class Form1
         End If
         ' Collapse all children
         Me.TreeView1.CollapseAll()
+        NodeCollection = Me.TreeView1.Nodes(0)
         If InStrRev(Path, "\") = 1 Then
             Path = Path.Substring(0, Len(Path - 1))
         End If
@@ -1484,7 +1487,7 @@ LevelFoundN:
             ' it, so at most 255 characters are read.
             GetWindowText(startButtonHwnd, s, Len(s)) ' Grab the text.
             s = s.Trim()
-            s = s.Substring(0, s.Length - 1) ' Chop the last character off so it is not 'Start( )'.
+            If s.Length > 0 Then s = s.Substring(0, s.Length - 1) ' Chop the last character off so it is not 'Start( )'.
             Return s
         End Get
         Set(ByVal value As String)

@@ -41,6 +41,7 @@ Module ModGen
 
         'check for null
         If InStr(1, fs.ReadLine, Chr(0), vbBinaryCompare) Then IsImportBinary = True
+        fs.Close()
 
     End Function
     Public Function AddBackSlash(ByVal mPath As String) As String
@@ -110,6 +111,9 @@ Module ModGen
         ShortPath = New String(nullChar, cBuf)
 
         mResult = GetShortPathName(LongPath, ShortPath, cBuf)
+        ' A short form longer than the long one, as for a name with a space, gives the size it
+        ' needs, and the call is made again with a buffer of that size.
+        If mResult > cBuf Then cBuf = mResult : ShortPath = New String(nullChar, cBuf) : mResult = GetShortPathName(LongPath, ShortPath, cBuf)
 
         GetDosPath = StripTerminator(ShortPath)
 
