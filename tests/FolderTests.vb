@@ -38,7 +38,8 @@ Public Class FolderTests
                  Main.TreeView1.Controls.OfType(Of TextBox).Single().Text = "Fun"
                  office.EndEdit(False)
                  Assert.Equal(1, Main.TreeView1.Nodes.Count)
-                 ' A folder with no drive colon in its path: the message once, and nothing moves.
+                 ' Current User's root has no drive colon in its path (its listing gives the second
+                 ' message): the refusal shows once and the tree keeps one root.
                  Main.ToolStripButton4.PerformClick()
                  RightClick(Main.TreeView1.Nodes(0))
                  Main.RenameFolderToolStripMenuItem.PerformClick()
