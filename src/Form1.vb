@@ -299,17 +299,17 @@ Public Class Form1
 
     Private Sub TreeView1_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.AfterLabelEdit
         ' The old path comes from the last mouse press on the tree, not from e.Node.
-        Dim sxd As String = NodeSelectedFullPath
+        Dim OldPath As String = NodeSelectedFullPath
         '   e.Label is the new label. It may be "" or null
         If e.Label Is Nothing Then Exit Sub
         ' Paths without a drive colon are treated as not renamable; every node under an absolute
         ' root has one.
-        If InStr(sxd, ":") = 0 Then e.CancelEdit = True : MsgBox("Folder cannot be renamed") : Exit Sub
+        If InStr(OldPath, ":") = 0 Then e.CancelEdit = True : MsgBox("Folder cannot be renamed") : Exit Sub
 
         Try
             Dim newlabel As String = e.Label
             'get the original path of the node
-            Dim path As String = sxd
+            Dim path As String = OldPath
             Dim res As Int16 'must be signed
             res = InStrRev(path, "\")
             'Treeview root path ends with \, so the RIGHT search will return 1.
@@ -321,7 +321,7 @@ Public Class Form1
             ' backslash. "C:\Menu\Old" gives "C:\Menu\", and label "New" then makes "C:\Menu\New".
             path = path.Substring(0, res)    'take all but the last node from the full path
             path = path + e.Label 'add the new label
-            Directory.Move((sxd), path)
+            Directory.Move((OldPath), path)
         Catch ex As Exception
             MsgBox("Folder cannot be renamed")
             Me.TreeView1.Nodes.Clear()
@@ -842,7 +842,7 @@ Public Class Form1
     End Sub
 
     Public Sub AddNewDirectory()
-        Dim extantion As String
+        Dim FolderName As String
         Dim strFileExt As String
         Dim strLastWriteTime As String
         Dim ChildNode As TreeNode
@@ -916,10 +916,10 @@ Public Class Form1
         ' InStrRev is 1-based and Substring 0-based, so this takes the text after the last "\". In
         ' "C:\M\New Folder" the last "\" is at 5, and Substring(5) is "New Folder".
         index = InStrRev(filename, "\")
-        extantion = filename.Substring(index)
+        FolderName = filename.Substring(index)
 
         ' The child is added under NodeSelected, the node from the last tree mouse press.
-        ChildNode = NodeSelected.nodes.add(extantion)
+        ChildNode = NodeSelected.nodes.add(FolderName)
         ChildNode.Tag = filename
         Me.TreeView1.SelectedNode = ChildNode
     End Sub

@@ -48,13 +48,13 @@ Public Class Val
     Private Const MAX_PATH As Integer = 260
 
     Dim strKeyAllUsers As String
-    Public xxxx, d As Integer
+    Public IconIndex, RowCount As Integer
     Public SelectedListItem As Integer
     Dim ProbFixed As Boolean
 
     Private Sub Val_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        xxxx = 0
-        d = 0
+        IconIndex = 0
+        RowCount = 0
     End Sub
 
     ''' <summary>
@@ -64,7 +64,7 @@ Public Class Val
     Public Function Validator(ByVal Path As String)
         Try
 
-            Dim JunkCtr As Integer
+            Dim LnkPos As Integer
             Dim DIR As New DirectoryInfo(Path)
             Dim dirs As DirectoryInfo() = DIR.GetDirectories
             For Each subdirectory As DirectoryInfo In dirs
@@ -75,27 +75,30 @@ Public Class Val
             For Each file As FileInfo In Files
                 ' InStr returns 1 only when the lower-cased extension begins with ".lnk", so
                 ' ".LNK" also counts as a shortcut.
-                JunkCtr = InStr(1, LCase(file.Extension), LCase(".lnk"))
-                If JunkCtr = 1 Then
+                LnkPos = InStr(1, LCase(file.Extension), LCase(".lnk"))
+                If LnkPos = 1 Then
                     ' Lets the form repaint Label1 and handle input during a long scan.
                     Application.DoEvents()
                     Label1.Text = file.Name
                     AddImages(file.FullName, False)
-                    ' AddImages must run first, so that image xxxx exists when it is read here.
-                    UninstallIcon.Image = imlLargeListView.Images.Item(xxxx)
+                    ' AddImages must run first, so that image IconIndex exists when it is read
+                    ' here.
+                    UninstallIcon.Image = imlLargeListView.Images.Item(IconIndex)
                     ' A shortcut is listed only when its target is missing and the target path
                     ' contains ".exe", matched case-sensitively.
                     If System.IO.File.Exists(Form1.getShortcutTarget(PathOnly(file.FullName), file.Name)) Then
 
                     ElseIf InStr(Form1.getShortcutTarget(PathOnly(file.FullName), file.Name), ".exe") >= 1 Then
-                        ' d counts listed rows, so the row just added sits at index d.
+                        ' RowCount counts listed rows, so the row just added sits at index
+                        ' RowCount.
                         ListView1.Items.Add(file.FullName)
-                        ListView1.Items.Item(d).SubItems.Add("RIGHT CLICK ENTRY TO SELECT REPAIR OPTION")
-                        ListView1.Items.Item(d).ImageIndex = xxxx : d += 1
+                        ListView1.Items.Item(RowCount).SubItems.Add("RIGHT CLICK ENTRY TO SELECT REPAIR OPTION")
+                        ListView1.Items.Item(RowCount).ImageIndex = IconIndex : RowCount += 1
                     End If
-                    ' xxxx advances for every shortcut, listed or not, because AddImages adds one
-                    ' image per shortcut and xxxx must stay equal to that image's index.
-                    xxxx += 1
+                    ' IconIndex advances for every shortcut, listed or not, because AddImages
+                    ' adds one image per shortcut and IconIndex must stay equal to that image's
+                    ' index.
+                    IconIndex += 1
                 End If
                 Application.DoEvents()
             Next
@@ -132,7 +135,7 @@ Public Class Val
     Public Sub SearchDrive(ByVal Path As String, ByVal LnkFileName As String)
         Try
             Label2.Visible = True : ProbFixed = False
-            Dim JunkCtr, JunkCtr2 As Integer
+            Dim NamePos, RecyclerPos As Integer
             Dim DIR As New DirectoryInfo(Path)
             Dim dirs As DirectoryInfo() = DIR.GetDirectories
             For Each subdirectory As DirectoryInfo In dirs
@@ -148,12 +151,12 @@ Public Class Val
                 Label2.Text = "Searching drive for solution....." & Chr(13) & file.FullName
                 Me.Update()
 
-                JunkCtr = InStr(LCase(file.FullName), LCase(LnkFileName))
+                NamePos = InStr(LCase(file.FullName), LCase(LnkFileName))
 
-                JunkCtr2 = InStr(LCase(file.FullName), LCase("recycler"))
+                RecyclerPos = InStr(LCase(file.FullName), LCase("recycler"))
                 ' "recycler" at position 4 means the path begins "X:\RECYCLER", since a drive root
                 ' such as "C:\" is three characters, so that folder's hits are skipped.
-                If JunkCtr <> 0 And JunkCtr2 <> 4 Then
+                If NamePos <> 0 And RecyclerPos <> 4 Then
                     If MsgBox("Found file " & file.FullName & " do you wish to update your shortcut ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         Try
                             Form1.CreateShortCut(ListView1.Items(SelectedListItem).Text, file.FullName)
