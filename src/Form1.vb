@@ -27,7 +27,7 @@ Public Class Form1
         ''' Sizes 260 and 80 are fixed by the native SHFILEINFO layout; changing them breaks the
         ''' layout SHGetFileInfo fills.
         ''' </summary>
-        <MarshalAs(UnmanagedType.ByValTStr, sizeconst:=260)> Dim szDisplayName As String
+        <MarshalAs(UnmanagedType.ByValTStr, sizeconst:=MAX_PATH)> Dim szDisplayName As String
         <MarshalAs(UnmanagedType.ByValTStr, sizeconst:=80)> Dim szTypeName As String
     End Structure
 
@@ -1563,10 +1563,9 @@ LevelFoundN:
             ' cbSize must be the marshaled size of the class, or ShellExecuteEx rejects the call.
             T.cbSize = Marshal.SizeOf(GetType(SHELLEXECUTEINFO))
             T.lpFile = Path
-            T.nShow = 5
-            ' 12 equals SEE_MASK_INVOKEIDLIST, which the "Properties" verb needs to open the
-            ' shell's property sheet; 5 above equals SW_SHOW.
-            T.fMask = 12
+            T.nShow = SW_SHOW
+            ' The "Properties" verb needs SEE_MASK_INVOKEIDLIST to open the shell's property sheet.
+            T.fMask = SEE_MASK_INVOKEIDLIST
             T.lpVerb = "Properties"
             ShellExecuteEX(T)
         Else
