@@ -94,9 +94,7 @@ Public Class Form1
                 For Each TN In TnC
                     TN.ImageIndex = 1
                 Next
-                If Clear = True Then
-                    Exit Sub
-                End If
+                Exit Sub
             End If
 
             Try
@@ -104,8 +102,6 @@ Public Class Form1
                     If SearchBy = NodeSearch.ByText Then
                         ' Case-insensitive substring match through UCase and InStr.
                         If InStr(1, UCase(TN.Text), UCase(Search)) > 0 Then
-                            Dim tempvar As Integer
-                            tempvar = tempvar + 1
                             ExpandParents(TN.Parent)
                             Exit Sub
                         End If
@@ -245,7 +241,6 @@ Public Class Form1
     Public ItemsSelected As Integer = 0
     Public RootKey As Microsoft.Win32.RegistryKey
     Private Sub AddImages(ByVal strFileName As String, ByVal IsFolder As Boolean)
-        Dim SmallIcon As IntPtr
         Dim Icn As Bitmap
         Dim shinfo As SHFILEINFO = New SHFILEINFO()
         ' The fixed-size string fields are filled to their full 260 and 80 characters before the
@@ -254,7 +249,7 @@ Public Class Form1
         shinfo.szTypeName = New String(ControlChars.NullChar, 80)
         ' SHGFI_ICON asks for an icon handle in shinfo.hIcon; the returned value itself is not
         ' used.
-        SmallIcon = SHGetFileInfo(strFileName, 0, shinfo, System.Runtime.InteropServices.Marshal.SizeOf(shinfo), SHGFI_ICON)
+        SHGetFileInfo(strFileName, 0, shinfo, System.Runtime.InteropServices.Marshal.SizeOf(shinfo), SHGFI_ICON)
 
         Icn = Icon.FromHandle(shinfo.hIcon).ToBitmap
         DestroyIcon(shinfo.hIcon)
@@ -437,7 +432,6 @@ Public Class Form1
         DI = New DirectoryInfo(Dir)
         Dim FS() As FileInfo
         Dim DIS() As DirectoryInfo
-        Dim FSz As Integer
         Dim idx As Integer
 
         Dir = DI.FullName
@@ -507,7 +501,7 @@ Public Class Form1
             Try
                 If System.IO.File.Exists(FI.FullName) = True Then
                     If System.IO.File.Exists(FI2.FullName) = False Then
-                        Dim DI As DirectoryInfo, dirs As String
+                        Dim DI As DirectoryInfo
                         DI = New DirectoryInfo(FI2.DirectoryName)
 
                         If Not DI.Exists() Then DI.Create()
@@ -570,14 +564,12 @@ Public Class Form1
             ' that is not a tree node lands here too and is left alone.
             Dim lvi2 As ListViewItem() = CType(e.Data.GetData("System.Windows.Forms.ListViewItem()"), ListViewItem())
             If lvi2 Is Nothing Then Exit Sub
-            Dim c As Integer = 0
             Dim File As String
             Dim strFileExt As String
             Dim strLastWriteTime As String
             For Each lvi As ListViewItem In lvi2
                 ' The moved file keeps its own name, extension included.
-                System.IO.File.Move(lvi2(c).Tag, Me.TreeView1.SelectedNode.FullPath & "\" & Path.GetFileName(lvi2(c).Tag))
-                c += 1
+                System.IO.File.Move(lvi.Tag, Me.TreeView1.SelectedNode.FullPath & "\" & Path.GetFileName(lvi.Tag))
             Next
             Me.ListView1.Items.Clear()
             ' The refresh reads the target folder from Tag rather than FullPath.
@@ -793,8 +785,7 @@ Public Class Form1
             NodeIndex = Me.TreeView1.GetNodeAt(e.Location).Index
             ' The old selection's full path is read and written back into its Tag, keeping Tag
             ' equal to that node's directory.
-            Dim b As String = Me.TreeView1.SelectedNode.FullPath
-            Me.TreeView1.SelectedNode.Tag = b
+            Me.TreeView1.SelectedNode.Tag = Me.TreeView1.SelectedNode.FullPath
             Me.TreeView1.Update()
         Catch ex As Exception
 
@@ -849,8 +840,6 @@ Public Class Form1
         Dim index As Integer
         Dim WhereTo As String
         Dim newDirectory As String
-        Dim Node As TreeNode
-        Node = Me.TreeView1.SelectedNode
         ' SelectedTreeNode holds the path last hovered in NodeMouseHover, so the new folder goes
         ' under the hovered node. DragOver also writes a TreeNode into it.
         WhereTo = Me.SelectedTreeNode
@@ -933,7 +922,6 @@ Public Class Form1
     End Sub
 
     Public Function SelectFolder(ByVal Path As String) As Boolean
-        Dim rootPath As String = "Desktop\My Computer\"
         Dim NodeCollection As TreeNode
         Dim rootFound As Boolean = True
         Dim otherNodesFound As Boolean = False
@@ -941,7 +929,6 @@ Public Class Form1
         Dim subFolder As String
         Dim SearchPath As String
         Dim cn As TreeNode
-        Dim Node As TreeNode
         If Path = "" Then
             Exit Function
         End If
@@ -1221,7 +1208,6 @@ LevelFoundN:
     ''' </summary>
     Public Function SearchIt(ByVal WhichList As String, ByVal What As String, ByVal Clear As Boolean)
         If WhichList = "folders" Then
-            Dim x As Long = 0
             Dim tNodeSearch As New TreeNodeSearch
 
             Try
@@ -1251,14 +1237,7 @@ LevelFoundN:
         Form2.Show()
     End Sub
     Function SearchNodes(ByVal NodeName As TreeNode) As Integer
-        Dim NodeFound As Boolean = False
-        Dim SearchTerm As String
-        Dim div, ty As Integer
-        Dim chn As TreeNode
-
         Try
-            Dim found As Integer = False
-            Dim i As Integer = 0
             Dim tempnode As TreeNode = Nothing
             MsgBox(NodeName.Tag)
             Dim symbols As TreeNodeCollection = NodeName.Nodes

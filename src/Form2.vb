@@ -44,7 +44,6 @@ Public Class Form2
     End Structure
 
     Private Sub AddImages(ByVal strFileName As String, ByVal IsFolder As Boolean)
-        Dim hImg As IntPtr
         Dim imgBit As Bitmap
         Dim shInfo As New SHFILEINFO()
 
@@ -52,7 +51,7 @@ Public Class Form2
         shInfo.szDisplayName = New String(Chr(0), MAX_PATH)
         shInfo.szTypeName = New String(Chr(0), 80)
 
-        hImg = SHGetFileInfo(strFileName, 0, shInfo, System.Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON)
+        SHGetFileInfo(strFileName, 0, shInfo, System.Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON)
 
         If shInfo.hIcon = IntPtr.Zero Then Exit Sub
         imgBit = System.Drawing.Icon.FromHandle(shInfo.hIcon).ToBitmap
@@ -99,20 +98,16 @@ Public Class Form2
                 ' case-insensitive. An empty search text matches everything.
                 d = InStr(1, LCase(dra.FullName), LCase(TextBox1.Text), vbBinaryCompare)
                 Dim j As ListViewItem
-                Dim i As ListViewGroup
-                Dim m As Integer
                 Dim p As Integer
                 ' A value of 4 means "recycler" starts right after a drive root, as in
                 ' "c:\recycler\..." where "c:\" takes positions 1 to 3.
                 p = InStr(LCase(dra.FullName), LCase("recycler"), vbBinaryCompare)
                 If d <> 0 AndAlso p <> 4 Then
-                    i = FilesLV.Groups.Item(0)
                     j = FilesLV.Items.Add(dra.FullName)
-                    j.Group = i
-                    m = j.Index
+                    j.Group = FilesLV.Groups.Item(0)
                     ' The hidden second column holds the path handed to Form1.SearchIt on
                     ' double-click. For a folder that is the folder itself.
-                    FilesLV.Items(m).SubItems.Add(dra.FullName)
+                    j.SubItems.Add(dra.FullName)
 
                 End If
 
@@ -127,22 +122,15 @@ Public Class Form2
             For Each fra In fi
                 d = InStr(1, LCase(fra.FullName), LCase(TextBox1.Text), vbBinaryCompare)
                 Dim j As ListViewItem
-                Dim i As ListViewGroup
-                Dim m As Integer
                 Dim p As Integer
                 p = InStr(LCase(fra.FullName), LCase("recycler"), vbBinaryCompare)
                 If d <> 0 Then
-                    If p = 4 Then
-                        Dim current As String
-                        current = fra.DirectoryName
-                    Else
-                        i = FilesLV.Groups.Item(1)
+                    If p <> 4 Then
                         j = FilesLV.Items.Add(fra.FullName)
-                        j.Group = i
-                        m = j.Index
+                        j.Group = FilesLV.Groups.Item(1)
                         ' For a file, the hidden column holds its containing folder, so
                         ' double-click opens that folder.
-                        FilesLV.Items(m).SubItems.Add(fra.DirectoryName)
+                        j.SubItems.Add(fra.DirectoryName)
                     End If
 
                 End If

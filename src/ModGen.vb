@@ -146,13 +146,9 @@ Module ModGen
     End Sub
 
     Public Function ShellFile(ByVal mfile As String, ByVal mParams As String, ByVal ShowStyle As Integer) As Integer
-        Dim mResult As Integer
-
         ' ShellExecute returns a value of 32 or less on failure, and that value is passed back
         ' unchanged.
-        mResult = ShellExecute(0, "", mfile, mParams, CurDir, ShowStyle)
-
-        ShellFile = mResult
+        ShellFile = ShellExecute(0, "", mfile, mParams, CurDir, ShowStyle)
 
     End Function
 

@@ -109,11 +109,11 @@ Public Class Val
 
     'Sub Routine to get the icons *******************************************************
     Private Sub AddImages(ByVal strFileName As String, ByVal IsFolder As Boolean)
-        Dim hImg As IntPtr : Dim fileInfo As New SHFILEINFO
+        Dim fileInfo As New SHFILEINFO
         ' The buffers are pre-sized to match the SizeConst of each field.
         fileInfo.szDisplayName = New String(Chr(0), MAX_PATH)
         fileInfo.szTypeName = New String(Chr(0), 80)
-        hImg = SHGetFileInfo(strFileName, 0, fileInfo, _
+        SHGetFileInfo(strFileName, 0, fileInfo, _
               Marshal.SizeOf(fileInfo), SHGFI_ICON)
         Dim myBitmap As Bitmap = Icon.FromHandle(fileInfo.hIcon).ToBitmap
         DestroyIcon(fileInfo.hIcon)
