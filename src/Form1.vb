@@ -125,7 +125,7 @@ Public Class Form1
 
             Catch ex As Exception
 
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
             End Try
         End Sub
 
@@ -137,7 +137,7 @@ Public Class Form1
                     TN.EnsureVisible()
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
             End Try
 
         End Sub
@@ -147,7 +147,7 @@ Public Class Form1
             Try
                 SearchTreeNode_Sub(Search, SearchBy, Tv.Nodes, Clear)
             Catch ex As Exception
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
             End Try
         End Sub
 
@@ -254,7 +254,7 @@ Public Class Form1
         Icn = Icon.FromHandle(shinfo.hIcon).ToBitmap
         DestroyIcon(shinfo.hIcon)
         ' The icon is stored keyed by the full path, and list rows find it through that key.
-        ImageList1.Images.Add(strFileName.ToString, Icn)
+        ImageList1.Images.Add(strFileName, Icn)
     End Sub
     Private Sub AddAllFolders(ByVal TNode As TreeNode, ByVal FolderPath As String)
         Dim SubTNode As TreeNode
@@ -316,7 +316,7 @@ Public Class Form1
             ' backslash. "C:\Menu\Old" gives "C:\Menu\", and label "New" then makes "C:\Menu\New".
             path = path.Substring(0, res)    'take all but the last node from the full path
             path = path + e.Label 'add the new label
-            Directory.Move((OldPath), path)
+            Directory.Move(OldPath, path)
         Catch ex As Exception
             MsgBox("Folder cannot be renamed")
             Me.TreeView1.Nodes.Clear()
@@ -363,12 +363,12 @@ Public Class Form1
                         Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
                         ' The image key is the full path, the same key AddImages stored the icon
                         ' under, so the row picks up that file's icon.
-                        ListView1.Items.Add(FileNameWithOutExt, File.ToString)
+                        ListView1.Items.Add(FileNameWithOutExt, File)
                         ' Index follows the row just added. This only holds because the list was
                         ' cleared at the top of the handler.
                         ListView1.Items(Index).Tag = File
-                        ListView1.Items(Index).SubItems.Add(strFileExt.ToString & " File")
-                        ListView1.Items(Index).SubItems.Add(strLastWriteTime.ToString)
+                        ListView1.Items(Index).SubItems.Add(strFileExt & " File")
+                        ListView1.Items(Index).SubItems.Add(strLastWriteTime)
                         Index += 1
 
                     End If
@@ -584,10 +584,10 @@ Public Class Form1
                             AddImages(File, True)
                             Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                             Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
-                            Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
+                            Me.ListView1.Items.Add(FileNameWithOutExt, File)
                             Me.ListView1.Items(Index).Tag = File
-                            Me.ListView1.Items(Index).SubItems.Add(strFileExt.ToString & " File")
-                            Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime.ToString)
+                            Me.ListView1.Items(Index).SubItems.Add(strFileExt & " File")
+                            Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime)
                             Index += 1
                         End If
                     Next
@@ -890,10 +890,10 @@ Public Class Form1
                         AddImages(File, False)
                         Dim FileNameOnly As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileNameOnly.Remove(Len(FileNameOnly) - 4, 4)
-                        Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
+                        Me.ListView1.Items.Add(FileNameWithOutExt, File)
                         Me.ListView1.Items(ItemIndex).Tag = File
-                        Me.ListView1.Items(ItemIndex).SubItems.Add(strFileExt.ToString & " File")
-                        Me.ListView1.Items(ItemIndex).SubItems.Add(strLastWriteTime.ToString)
+                        Me.ListView1.Items(ItemIndex).SubItems.Add(strFileExt & " File")
+                        Me.ListView1.Items(ItemIndex).SubItems.Add(strLastWriteTime)
                         ItemIndex += 1
                     End If
                 Next
@@ -1110,10 +1110,10 @@ LevelFoundN:
                         AddImages(File, False)
                         Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
-                        Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
+                        Me.ListView1.Items.Add(FileNameWithOutExt, File)
                         Me.ListView1.Items(Index).Tag = File
-                        Me.ListView1.Items(Index).SubItems.Add(strFileExt.ToString & " File")
-                        Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime.ToString)
+                        Me.ListView1.Items(Index).SubItems.Add(strFileExt & " File")
+                        Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime)
                         Index += 1
                     End If
                 Next
@@ -1223,7 +1223,7 @@ LevelFoundN:
                 tNodeSearch.SearchTreeNode(What, TreeNodeSearch.NodeSearch.ByPath, TreeView1, Clear)
 
             Catch ex As Exception
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
 
             Finally
                 tNodeSearch.Dispose()
@@ -1327,10 +1327,10 @@ LevelFoundN:
                         AddImages(File, False)
                         Dim FileName As String = File.Substring(File.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                         Dim FileNameWithOutExt As String = FileName.Remove(Len(FileName) - 4, 4)
-                        Me.ListView1.Items.Add(FileNameWithOutExt, File.ToString)
+                        Me.ListView1.Items.Add(FileNameWithOutExt, File)
                         Me.ListView1.Items(Index).Tag = File
-                        Me.ListView1.Items(Index).SubItems.Add(strFileExt.ToString & " File")
-                        Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime.ToString)
+                        Me.ListView1.Items(Index).SubItems.Add(strFileExt & " File")
+                        Me.ListView1.Items(Index).SubItems.Add(strLastWriteTime)
                         Index += 1
                     End If
                 Next

@@ -56,7 +56,7 @@ Public Class Form2
         If shInfo.hIcon = IntPtr.Zero Then Exit Sub
         imgBit = System.Drawing.Icon.FromHandle(shInfo.hIcon).ToBitmap
         DestroyIcon(shInfo.hIcon)
-        ImageList1.Images.Add(strFileName.ToString, imgBit)
+        ImageList1.Images.Add(strFileName, imgBit)
 
     End Sub
 
@@ -101,7 +101,7 @@ Public Class Form2
                 Dim p As Integer
                 ' A value of 4 means "recycler" starts right after a drive root, as in
                 ' "c:\recycler\..." where "c:\" takes positions 1 to 3.
-                p = InStr(LCase(dra.FullName), LCase("recycler"), vbBinaryCompare)
+                p = InStr(LCase(dra.FullName), "recycler", vbBinaryCompare)
                 If d <> 0 AndAlso p <> 4 Then
                     j = FilesLV.Items.Add(dra.FullName)
                     j.Group = FilesLV.Groups.Item(0)
@@ -123,7 +123,7 @@ Public Class Form2
                 d = InStr(1, LCase(fra.FullName), LCase(TextBox1.Text), vbBinaryCompare)
                 Dim j As ListViewItem
                 Dim p As Integer
-                p = InStr(LCase(fra.FullName), LCase("recycler"), vbBinaryCompare)
+                p = InStr(LCase(fra.FullName), "recycler", vbBinaryCompare)
                 If d <> 0 Then
                     If p <> 4 Then
                         j = FilesLV.Items.Add(fra.FullName)

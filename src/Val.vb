@@ -75,7 +75,7 @@ Public Class Val
             For Each file As FileInfo In Files
                 ' InStr returns 1 only when the lower-cased extension begins with ".lnk", so
                 ' ".LNK" also counts as a shortcut.
-                LnkPos = InStr(1, LCase(file.Extension), LCase(".lnk"))
+                LnkPos = InStr(1, LCase(file.Extension), ".lnk")
                 If LnkPos = 1 Then
                     ' Lets the form repaint Label1 and handle input during a long scan.
                     Application.DoEvents()
@@ -117,7 +117,7 @@ Public Class Val
               Marshal.SizeOf(fileInfo), SHGFI_ICON)
         Dim myBitmap As Bitmap = Icon.FromHandle(fileInfo.hIcon).ToBitmap
         DestroyIcon(fileInfo.hIcon)
-        imlLargeListView.Images.Add(strFileName.ToString, myBitmap)
+        imlLargeListView.Images.Add(strFileName, myBitmap)
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -153,7 +153,7 @@ Public Class Val
 
                 NamePos = InStr(LCase(file.FullName), LCase(LnkFileName))
 
-                RecyclerPos = InStr(LCase(file.FullName), LCase("recycler"))
+                RecyclerPos = InStr(LCase(file.FullName), "recycler")
                 ' "recycler" at position 4 means the path begins "X:\RECYCLER", since a drive root
                 ' such as "C:\" is three characters, so that folder's hits are skipped.
                 If NamePos <> 0 And RecyclerPos <> 4 Then
